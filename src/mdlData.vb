@@ -487,3 +487,50 @@ Module mdlData
         dnum = 30
     End Sub
 End Module
+
+'ユニットごとの測定条件
+Public Structure UnitSetting
+    Public measflg As Boolean                                   '使用するユニット
+    Public TcTypeFlg As Byte                                    '熱電対タイプ(0～7)
+End Structure
+'平均値計算用データ
+Public Structure AverageSum
+    Public dCnt As Integer                                      '計測数
+    Public dSum As Double                                       '計測値加算
+End Structure
+'測定条件
+Public Structure MeasSetting
+    Public unitset() As UnitSetting
+    Public tmflg As Boolean                                     'PCタイマー(秒)
+    Public tmInterval As Integer                                '測定間隔[ms]
+    Public averflg As Boolean
+    Public averNum As Integer
+    Public measType As Boolean                                  '測定タイプ(False=℃, True=μV)
+End Structure
+'ユニットごとの測定データ
+Public Structure MeasUnitData
+    Public msetting As UnitSetting
+    Public vbuf As ArrayList                                    '測定値(Double)
+    Public vmax As Single
+    Public vmin As Single
+    Public errflg As Boolean
+    Public averageData As AverageSum
+End Structure
+'測定メインデータ
+Public Structure MeasMainData
+    Public measType As Boolean
+    Public tmflg As Boolean
+    Public averflg As Boolean
+    Public Measflg As Boolean
+    Public tmInterval As Integer
+    Public averNum As Integer
+    Public DataCounter As Integer
+    Public TimerCounter As Integer
+    Public PCTmCounter As Integer
+    Public PCSetTimer As Integer
+    Public PCTmCntmax As Integer
+    Public FileMemo() As String
+    Public MeasDataMax As Single
+    Public MeasDataMin As Single
+    Public MeasStartDate As Date
+End Structure
