@@ -1,0 +1,3 @@
+Public Class dlgMessage
+
+End Class
