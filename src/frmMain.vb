@@ -1305,6 +1305,12 @@ Public Class frmMain
         RetCode = 0
         If gMeasMainData.tmflg = True Then
             'タイマー設定の場合
+            'タイマーカウンターの処理
+            gMeasMainData.PCTmCounter = gMeasMainData.PCTmCounter + 1
+            ' The reading is taken only on the tick where PCTmCounter reaches PCTmCntmax and wraps to 0.
+            If gMeasMainData.PCTmCounter < gMeasMainData.PCTmCntmax Then Exit Sub
+            'カウンタの初期化
+            gMeasMainData.PCTmCounter = 0
             RetCode = DevMeasure()
             If RetCode = 0 Then
                 'データの取得とグラフの書き込み
@@ -1320,13 +1326,6 @@ Public Class frmMain
                     Else
                         DispErrorMessage("データ処理中にエラー発生ため測定を中止しました")
                     End If
-                End If
-                'タイマーカウンターの処理
-                gMeasMainData.PCTmCounter = gMeasMainData.PCTmCounter + 1
-                ' PCTmCounter wraps to 0 at PCTmCntmax.
-                If gMeasMainData.PCTmCounter >= gMeasMainData.PCTmCntmax Then
-                    'カウンタの初期化
-                    gMeasMainData.PCTmCounter = 0
                 End If
             Else
                 StopMeasure()
