@@ -1,0 +1,159 @@
+Imports System.Windows.Forms.DataVisualization.Charting
+
+' One test a job of the main window (../shared/JOBS.md), each started from the window as a user
+' starts it.
+Public Class JobTests
+    Private Shared ReadOnly Readings() As String = {"20,30,,", "22,32,,", "24,34,,", "26,36,,"}
+
+    Private Shared Function Values(ByVal id As Integer) As Double()
+        Return gMeasUnitData(id).vbuf.Cast(Of Double).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Job01_StartShowsTheEmptyChartAndTheSavedConditions()
+        SaveSetting("UinitTC", "MeasInfo", "MflagID2", "True")
+        SaveSetting("UinitTC", "MeasInfo", "IntervalTM", "5000")
+        Using frm As frmMain = OpenMain(Readings)
+            Assert.Equal("熱電対温度測定ユニット", frm.Text)
+            Assert.True(gSetData.unitset(2).measflg)
+            Assert.Equal(5000, gSetData.tmInterval)
+            Assert.Equal(4, frm.Chart1.Series.Count)
+            Assert.Equal(1900.0, frm.Chart1.ChartAreas(0).AxisY.Maximum)
+            Assert.Equal(-300.0, frm.Chart1.ChartAreas(0).AxisY.Minimum)
+            Assert.Equal("測定開始", frm.btnMeasure.Text)
+            Assert.False(frm.btnDisp.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job02_MeasuringConditionsAreTakenFromTheDialog()
+        Using frm As frmMain = OpenMain(Readings)
+            OnDialog(Of dlgSetting)(Sub(d)
+                                        d.chkID0.Checked = False
+                                        d.chkID1.Checked = True
+                                        d.ComboBox2.SelectedIndex = 6
+                                        d.optTimer1.Checked = True
+                                        d.txtTimer1.Text = "50"
+                                        d.chkAverage.Checked = True
+                                        d.optMType2.Checked = True
+                                        d.OK_Button.PerformClick()
+                                    End Sub, Sub() frm.btnSetting.PerformClick())
+            Assert.False(gSetData.unitset(0).measflg)
+            Assert.True(gSetData.unitset(1).measflg)
+            Assert.Equal(6, CInt(gSetData.unitset(1).TcTypeFlg))
+            Assert.False(gSetData.tmflg)
+            Assert.Equal(500, gSetData.tmInterval)
+            Assert.True(gSetData.averflg)
+            Assert.Equal(50, gSetData.averNum)
+            Assert.True(gSetData.measType)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job03_SavedConditionsComeBackAtTheNextStart()
+        Using frm As frmMain = OpenMain(Readings)
+            SetConditions({3}, False, 250, 25)
+            gSetData.unitset(3).TcTypeFlg = 7
+            gSetData.measType = True
+            frm.btnMeasInfo.PerformClick()
+        End Using
+        InitSettingBuff()
+        Using frm As frmMain = OpenMain(Readings)
+            Assert.Equal({False, False, False, True}, gSetData.unitset.Select(Function(u) u.measflg).ToArray())
+            Assert.Equal(7, CInt(gSetData.unitset(3).TcTypeFlg))
+            Assert.False(gSetData.tmflg)
+            Assert.Equal(250, gSetData.tmInterval)
+            Assert.True(gSetData.averflg)
+            Assert.Equal(25, gSetData.averNum)
+            Assert.True(gSetData.measType)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job04_MeasuringByThePCTimerTakesAReadingATick()
+        Using frm As frmMain = OpenMain(Readings)
+            SetConditions({0, 1}, True, 1000)
+            frm.btnMeasure.PerformClick()
+            Assert.Equal("測定停止", frm.btnMeasure.Text)
+            PumpUntil(Function() gMeasMainData.DataCounter >= 2)
+            Assert.Equal("22.000", frm.lblID0.Text)
+            Assert.Equal("32.000", frm.lblID1.Text)
+            frm.btnMeasure.PerformClick()
+            Assert.Equal("測定開始", frm.btnMeasure.Text)
+            Assert.Equal({20.0, 22.0}, Values(0))
+            Assert.Equal({30.0, 32.0}, Values(1))
+            Assert.Equal(2, frm.Chart1.Series(1).Points.Count)
+            Assert.True(IO.File.Exists(gTempFilename))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job05_MeasuringByTheDeviceTimerWithAndWithoutAveraging()
+        Using frm As frmMain = OpenMain(Readings)
+            Measure(frm)
+            Assert.Equal({20.0, 22.0, 24.0, 26.0, 20.0}, Values(0).Take(5))
+            Assert.Equal(gMeasMainData.DataCounter, frm.Chart1.Series(0).Points.Count)
+            Assert.True(IO.File.Exists(gTempFilename))
+            SetConditions({0, 1}, False, 40, 4)
+            Answering(DialogResult.Yes, Sub() frm.btnMeasure.PerformClick())
+            PumpUntil(Function() gMeasMainData.DataCounter >= 3)
+            frm.btnMeasure.PerformClick()
+            Assert.All(Values(0), Sub(v) Assert.Equal(23.0, v))
+            Assert.All(Values(1), Sub(v) Assert.Equal(33.0, v))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job06_AUnitNotFoundShowsItsCodeAndDoesNotMeasure()
+        Using frm As frmMain = OpenMain(Readings)
+            SetConditions({0, 2}, True, 1000)
+            Dim texts As List(Of String) = Answering(DialogResult.OK, Sub() frm.btnMeasure.PerformClick())
+            Assert.Equal({"指定のデバイスが見つからない"}, texts)
+            Assert.False(gMeasMainData.Measflg)
+            Assert.False(frm.TimerGraph.Enabled)
+            Assert.Equal("測定開始", frm.btnMeasure.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job07_DataDisplayListsTheReadingsAndFollowsTheCursor()
+        Using frm As frmMain = OpenMain(Readings)
+            Measure(frm)
+            frm.btnDisp.PerformClick()
+            PumpUntil(Function() Application.OpenForms.OfType(Of dlgDispData).Any(Function(f) f.Visible))
+            Dim dlg As dlgDispData = Application.OpenForms.OfType(Of dlgDispData).First()
+            Assert.Equal(gMeasMainData.DataCounter, dlg.ListView1.VirtualListSize)
+            Assert.Equal("24.000", dlg.ListView1.Items(2).SubItems(2).Text)
+            Invoke(frm, "Chart1_MouseDown", frm.Chart1, LeftAt(100, 100))
+            Assert.Equal({CInt(grXCurPos)}, dlg.ListView1.SelectedIndices.Cast(Of Integer))
+            dlg.Close()
+            frm.btnDisp.PerformClick()
+            Assert.True(dlg.Visible)
+            Answering(DialogResult.Yes, Sub() frm.btnMeasure.PerformClick())
+            Assert.False(dlg.Visible)
+            frm.btnMeasure.PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job08_SaveWritesTheMemosAndTheData()
+        Dim path As String = NewFileName()
+        Using frm As frmMain = OpenMain(Readings)
+            Measure(frm)
+            Dim saved() As Double = Values(0)
+            OnDialog(Of Form)(Sub(f)
+                                  Dim save As dlgFileSave = TryCast(f, dlgFileSave)
+                                  If save IsNot Nothing Then
+                                      save.txtMemo1.Text = "memo one"
+                                      save.txtMemo2.Text = "memo two"
+                                      save.BeginInvoke(New Action(AddressOf save.OK_Button.PerformClick))
+                                  End If
+                                  TypedFileName(f, path)
+                              End Sub, Sub() frm.btnSave.PerformClick())
+            InitMeasureParam()
+            Assert.Equal(0, CInt(Invoke(frm, "ReadFileDataN", path)))
+            Assert.Equal({"memo one", "memo two", "", "", ""}, gMeasMainData.FileMemo)
+            Assert.Equal(saved, Values(0))
+        End Using
+    End Sub
+End Class
