@@ -3,7 +3,7 @@ Module mdlDevice
 
     ''' <summary>
     ''' Opens each selected unit in ID order and stops at the first driver code above 0. It shows
-    ''' that code's message, closes that unit and returns False. ret stays 99 only when no unit is
+    ''' that code's message, closes the selected units, those opened before it too, and returns False. ret stays 99 only when no unit is
     ''' selected, and that case also returns False.
     ''' </summary>
     Public Function DeviceOpen() As Boolean
@@ -18,7 +18,7 @@ Module mdlDevice
                     ret = Tusbs01tc_Device_Open(i)
                     If ret > 0 Then
                         Call DispErrcodeMessage(ret)
-                        Tusbs01tc_Device_Close(i)
+                        Call DeviceClose()
                         DeviceOpen = False
                         Exit Try
                     End If
