@@ -88,6 +88,7 @@ Public Class frmMain
         If gMeasMainData.Measflg = True Then
             DispErrorMessage("測定中です。中止してから終了して下さい。")
             Flg = False
+            e.Cancel = True
         Else
             mDispDataDlg.Close()
             If System.IO.File.Exists(gTempFilename) = True Then
