@@ -112,6 +112,10 @@ Public Class JobTests
             Assert.False(gMeasMainData.Measflg)
             Assert.False(frm.TimerGraph.Enabled)
             Assert.Equal("測定開始", frm.btnMeasure.Text)
+            SetConditions({0}, True, 1000)
+            frm.btnMeasure.PerformClick()
+            Assert.True(gMeasMainData.Measflg)
+            frm.btnMeasure.PerformClick()
         End Using
     End Sub
 
@@ -154,6 +158,121 @@ Public Class JobTests
             Assert.Equal(0, CInt(Invoke(frm, "ReadFileDataN", path)))
             Assert.Equal({"memo one", "memo two", "", "", ""}, gMeasMainData.FileMemo)
             Assert.Equal(saved, Values(0))
+            Assert.Equal({False, 10, False, False}, New Object() {gMeasMainData.tmflg, gMeasMainData.tmInterval, gMeasMainData.averflg, gMeasMainData.measType})
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job09_ReadingAFileDrawsItsReadings()
+        Dim path As String = NewFileName()
+        Using frm As frmMain = OpenMain(Readings)
+            Measure(frm)
+            gMeasMainData.FileMemo(0) = "memo"
+            WriteBinaryfileN(path)
+            Dim saved() As Double = Values(1)
+            Answering(DialogResult.Yes, Sub() OnDialog(Of Form)(Sub(f) TypedFileName(f, path), Sub() frm.btnRead.PerformClick()))
+            PumpUntil(Function() frm.Chart1.Series(1).Points.Count = saved.Length And Not frm.Timer3.Enabled)
+            Assert.Equal(saved, Values(1))
+            Assert.Equal(saved.Length, frm.Chart1.Series(1).Points.Count)
+            Assert.Equal("memo", gMeasMainData.FileMemo(0))
+            Assert.Equal("開始時刻： " & gMeasMainData.MeasStartDate.ToString("yyyy/M/d H:m:s"), frm.lblStartDateTime.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job10_PrintPreviewsTheGraphPage()
+        Using frm As frmMain = OpenMain(Readings)
+            Assert.Equal({"データがありません"}, Answering(DialogResult.OK, Sub() frm.btnPrint.PerformClick()))
+            Measure(frm)
+            Dim pages As Integer = 0
+            AddHandler frm.PrintDocument1.PrintPage, Sub() pages += 1
+            OnDialog(Of PrintPreviewDialog)(Sub(p) p.Close(), Sub() frm.btnPrint.PerformClick())
+            Assert.Equal(1, pages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job11_YAxisAutomaticOrFixedByTheBoxes()
+        Using frm As frmMain = OpenMain(Readings)
+            Measure(frm)
+            Dim ax As Axis = frm.Chart1.ChartAreas(0).AxisY
+            Assert.Equal({-100.0, 100.0}, {ax.Minimum, ax.Maximum})
+            frm.optGrYtype2.PerformClick()
+            frm.txtDispMax.Text = "49.5"
+            frm.txtDispMin.Text = "10.2"
+            frm.btnSetYMaxmin.PerformClick()
+            Assert.Equal({10.0, 50.0}, {ax.Minimum, ax.Maximum})
+            frm.txtDispMax.Text = "5"
+            frm.btnSetYMaxmin.PerformClick()
+            Assert.Equal({Color.Red, Color.Red}, {frm.txtDispMax.BackColor, frm.txtDispMin.BackColor})
+            Assert.Equal({10.0, 50.0}, {ax.Minimum, ax.Maximum})
+            frm.optGrYtype1.PerformClick()
+            Assert.Equal({-100.0, 100.0}, {ax.Minimum, ax.Maximum})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job12_XAxisWholeDataOrScrolledByHand()
+        Using frm As frmMain = OpenMain(Readings)
+            Measure(frm)
+            Dim ax As Axis = frm.Chart1.ChartAreas(0).AxisX
+            frm.optGMode3.PerformClick()
+            frm.cmbDispDatnum.SelectedIndex = 0
+            Dim first As Integer = grSettingXMin
+            Assert.Equal({first - 1.0, first + 9.0}, {ax.Minimum, ax.Maximum})
+            frm.btnGrLeft.PerformClick()
+            Assert.Equal({first - 6.0, first + 5.0}, {ax.Minimum, ax.Maximum})
+            frm.btnGrRight.PerformClick()
+            Assert.Equal({first - 1.0, first + 9.0}, {ax.Minimum, ax.Maximum})
+            frm.optGMode1.PerformClick()
+            Assert.Equal({0.0, CDbl(gMeasMainData.DataCounter)}, {ax.Minimum, ax.Maximum})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job13_XLabelsTimeOfDayOrElapsed()
+        Using frm As frmMain = OpenMain(Readings)
+            Measure(frm)
+            frm.optDispmode1.Checked = True
+            Invoke(frm, "optDispmode1_MouseClick", frm.optDispmode1, LeftAt(1, 1))
+            Dim first As Date = gMeasMainData.MeasStartDate.AddMilliseconds(10)
+            Assert.Equal(XTITLE1, frm.lblXTitle.Text)
+            Assert.Equal(first.ToString("yyyy/MM/dd") & vbCrLf & first.ToString("HH:mm:ss"), frm.lblDataFirst.Text)
+            frm.optDispmode2.Checked = True
+            Invoke(frm, "optDispmode2_MouseClick", frm.optDispmode2, LeftAt(1, 1))
+            Assert.Equal(XTITLE2, frm.lblXTitle.Text)
+            Assert.Equal("00:00:00.01", frm.lblDataFirst.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job14_ValuesAtTheChartCursor()
+        Using frm As frmMain = OpenMain(Readings)
+            Measure(frm)
+            frm.optDV2.PerformClick()
+            Invoke(frm, "Chart1_MouseDown", frm.Chart1, LeftAt(100, 100))
+            Dim k As Integer = CInt(grXCurPos)
+            Assert.InRange(k, 1, gMeasMainData.DataCounter - 1)
+            Assert.Equal(Format(Values(0)(k), "###0.000"), frm.lblID0.Text)
+            Assert.Equal(GetPastMeasTMStr(k + 1), frm.lblDataCursor.Text)
+            frm.optDV1.PerformClick()
+            Assert.Equal("", frm.lblID0.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job15_CloseIsRefusedWhileMeasuringAndAsksFirst()
+        Dim frm As frmMain = OpenMain(Readings)
+        Assert.Equal({"終了しますか"}, Answering(DialogResult.No, Sub() frm.btnClose.PerformClick()))
+        SetConditions({0}, True, 1000)
+        frm.btnMeasure.PerformClick()
+        PumpUntil(Function() IO.File.Exists(gTempFilename))
+        Assert.Equal({"測定中です。中止してから終了して下さい。"}, Answering(DialogResult.OK, Sub() frm.Close()))
+        frm.btnMeasure.PerformClick()
+        Assert.Equal({"データが消去されますが終了してもよろしいですか"}, Answering(DialogResult.No, Sub() frm.btnClose.PerformClick()))
+        Assert.True(frm.Visible)
+        Answering(DialogResult.Yes, Sub() frm.btnClose.PerformClick())
+        Assert.True(frm.IsDisposed)
+        Assert.False(IO.File.Exists(gTempFilename))
     End Sub
 End Class
