@@ -1211,7 +1211,7 @@ Public Class frmMain
                 ' The left edge snaps to a multiple of half the window, so the view moves in
                 ' half-window jumps. With 100 shown and 230 points the range is 200..299. The
                 ' smallest list entry is 10, so xNumhalf is at least 5.
-                grSettingXMin = gMeasMainData.DataCounter \ xNumhalf * xNumhalf
+                grSettingXMin = (gMeasMainData.DataCounter \ xNumhalf) * xNumhalf
                 '表示数の半分単位で移動する
                 '常に最後のデータを表示しておく
                 If grSettingXMin < 1 Then
