@@ -14,41 +14,43 @@ Module mdlPrint
     End Sub
 
     ''' <summary>
-    ''' Draws the one page in millimetres: the start time, the memo lines that are not empty, the
-    ''' graph as wide as the printable area allows at its ratio, and under it the time of the first
-    ''' and last point shown and the Y unit.
+    ''' Draws the one page within the margins: the start time, the memo lines that are not empty,
+    ''' the graph as wide as the margins allow at its ratio, and under it the time of the first and
+    ''' last point shown and the Y unit. The page is drawn into a bitmap of the margins, a pixel a
+    ''' hundredth of an inch, and the bitmap onto the page, since Mono places text in other units on
+    ''' paper than in the preview.
     ''' </summary>
     Public Sub PrintMeasGraph(ByVal e As PrintPageEventArgs)
-        Dim g As Graphics = e.Graphics
-        Dim area As New RectangleF(e.MarginBounds.X * 0.254F, e.MarginBounds.Y * 0.254F, _
-                                   e.MarginBounds.Width * 0.254F, e.MarginBounds.Height * 0.254F)
-        g.PageUnit = GraphicsUnit.Millimeter
-        Using fnt As New Font(SystemFonts.DefaultFont.FontFamily, 10)
-            Dim lineH As Single = fnt.GetHeight(g)
-            Dim y As Single = area.Top
-            g.DrawString("開始時刻： " & gMeasMainData.MeasStartDate.ToString("yyyy/M/d H:m:s"), fnt, Brushes.Black, area.Left, y)
-            y += lineH * 1.5F
-            For i As Byte = 0 To mdlData.FILEMEMOMAX - 1
-                If gMeasMainData.FileMemo(i) <> "" Then
-                    g.DrawString(gMeasMainData.FileMemo(i), fnt, Brushes.Black, area.Left, y)
-                    y += lineH
+        Using page As New Bitmap(e.MarginBounds.Width, e.MarginBounds.Height)
+            page.SetResolution(100, 100)
+            Using g As Graphics = Graphics.FromImage(page), fnt As New Font(SystemFonts.DefaultFont.FontFamily, 10)
+                Dim lineH As Single = fnt.GetHeight(g)
+                Dim y As Single = 0
+                g.Clear(Color.White)
+                g.DrawString("開始時刻： " & gMeasMainData.MeasStartDate.ToString("yyyy/M/d H:m:s"), fnt, Brushes.Black, 0, y)
+                y += lineH * 1.5F
+                For i As Byte = 0 To mdlData.FILEMEMOMAX - 1
+                    If gMeasMainData.FileMemo(i) <> "" Then
+                        g.DrawString(gMeasMainData.FileMemo(i), fnt, Brushes.Black, 0, y)
+                        y += lineH
+                    End If
+                Next
+                y += lineH / 2
+                '印刷範囲に収まるグラフの大きさ
+                Dim grW As Single = page.Width
+                Dim grH As Single = grW / mPrGraphRatio
+                If grH > page.Height - y - lineH * 2 Then
+                    grH = page.Height - y - lineH * 2
+                    grW = grH * mPrGraphRatio
                 End If
-            Next
-            y += lineH / 2
-            '印刷範囲に収まるグラフの大きさ
-            Dim grW As Single = area.Width
-            Dim grH As Single = grW / mPrGraphRatio
-            If grH > area.Bottom - y - lineH * 2 Then
-                grH = area.Bottom - y - lineH * 2
-                grW = grH * mPrGraphRatio
-            End If
-            g.DrawImage(mPrGraphImage, area.Left, y, grW, grH)
-            y += grH
-            Dim unitStr As String = If(gMeasMainData.measType, "μV", "℃")
-            Dim lastStr As String = GetPastMeasTMStr(grSettingXMax)
-            g.DrawString(GetPastMeasTMStr(grSettingXMin), fnt, Brushes.Black, area.Left, y)
-            g.DrawString(unitStr, fnt, Brushes.Black, area.Left + grW / 2, y)
-            g.DrawString(lastStr, fnt, Brushes.Black, area.Left + grW - g.MeasureString(lastStr, fnt).Width, y)
+                g.DrawImage(mPrGraphImage, 0, y, grW, grH)
+                y += grH
+                Dim lastStr As String = GetPastMeasTMStr(grSettingXMax)
+                g.DrawString(GetPastMeasTMStr(grSettingXMin), fnt, Brushes.Black, 0, y)
+                g.DrawString(If(gMeasMainData.measType, "μV", "℃"), fnt, Brushes.Black, grW / 2, y)
+                g.DrawString(lastStr, fnt, Brushes.Black, grW - g.MeasureString(lastStr, fnt).Width, y)
+            End Using
+            e.Graphics.DrawImage(page, e.MarginBounds)
         End Using
     End Sub
 
@@ -58,6 +60,8 @@ Module mdlPrint
     Public Sub PrintSetting(ByVal setupDlg As PageSetupDialog, ByVal doc As PrintDocument, ByVal preview As PrintPreviewDialog)
         setupDlg.Document = doc
         If setupDlg.ShowDialog() = DialogResult.OK Then
+            'プレビューの後も用紙に印刷する
+            doc.PrintController = New StandardPrintController
             doc.Print()
         End If
     End Sub
