@@ -907,12 +907,22 @@ Public Class frmMain
                 toolstrip.Items.Insert(0, toolstripbutton)  '先頭に追加
                 AddHandler toolstripbutton.Click, AddressOf OutPrinter
             End If
+            ' Mono's preview has a ToolBar in place of toolStrip1, and its print button prints nothing.
+            Dim toolbar As ToolBar = objPreview.Controls.OfType(Of ToolBar)().FirstOrDefault()
+            If toolbar IsNot Nothing Then
+                RemoveHandler toolbar.ButtonClick, AddressOf PreviewToolBar_ButtonClick
+                AddHandler toolbar.ButtonClick, AddressOf PreviewToolBar_ButtonClick
+            End If
             objPreview.Size = New System.Drawing.Size(1000, 900)    'ダイアログの大きさ
             objPreview.PrintPreviewControl.Zoom = 0.75  'プレビューの倍率
             objPreview.ShowDialog()
 
         Catch ex As Exception
         End Try
+    End Sub
+
+    Private Sub PreviewToolBar_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        If e.Button Is CType(sender, ToolBar).Buttons(0) Then OutPrinter()
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
@@ -1369,7 +1379,8 @@ Public Class frmMain
 
     Private Sub PrintDocument1_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.EndPrint
         '印刷後にプレビューを閉じる
-        If e.PrintAction <> Printing.PrintAction.PrintToPreview AndAlso PrintPreviewDialog1.IsDisposed = False Then
+        ' The controller tells a preview from a print; Mono gives every print PrintAction.PrintToFile.
+        If Not PrintDocument1.PrintController.IsPreview AndAlso PrintPreviewDialog1.IsDisposed = False Then
             PrintPreviewDialog1.Close()
         End If
 
