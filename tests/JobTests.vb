@@ -186,8 +186,16 @@ Public Class JobTests
             Measure(frm)
             Dim pages As Integer = 0
             AddHandler frm.PrintDocument1.PrintPage, Sub() pages += 1
-            OnDialog(Of PrintPreviewDialog)(Sub(p) p.Close(), Sub() frm.btnPrint.PerformClick())
-            Assert.Equal(1, pages)
+            OnDialog(Of Form)(Sub(f)
+                                  If TypeOf f Is PrintPreviewDialog Then
+                                      Dim bar As ToolBar = f.Controls.OfType(Of ToolBar).First()
+                                      f.BeginInvoke(New Action(Sub() Invoke(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(bar.Buttons(0)))))
+                                  ElseIf f.Text = "Page Setup" Then
+                                      f.AcceptButton.PerformClick()
+                                  End If
+                              End Sub, Sub() frm.btnPrint.PerformClick())
+            Assert.Equal(2, pages)
+            Assert.False(frm.PrintPreviewDialog1.Visible)
         End Using
     End Sub
 
