@@ -3,8 +3,8 @@ Module mdlDevice
 
     ''' <summary>
     ''' Opens each selected unit in ID order and stops at the first driver code above 0. It shows
-    ''' that code's message, closes the selected units, those opened before it too, and returns False. ret stays 99 only when no unit is
-    ''' selected, and that case also returns False.
+    ''' that code's message, closes the selected units, those opened before it too, and returns
+    ''' False. ret stays 99 only when no unit is selected, and that case also returns False.
     ''' </summary>
     Public Function DeviceOpen() As Boolean
         Dim i As Short

@@ -4,6 +4,8 @@ Imports System.Reflection
 ' acts on the modal dialogs and message boxes it shows.
 Module Helpers
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    ' The driver stand-in's sample lines for ID0 and ID1; ID2 and ID3 are not connected.
+    Public ReadOnly Readings() As String = {"20,30,,", "22,32,,", "24,34,,", "26,36,,"}
 
     ' Points the driver stand-in at these sample lines and opens the main window.
     Public Function OpenMain(ParamArray readings() As String) As frmMain

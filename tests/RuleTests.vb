@@ -2,8 +2,6 @@ Imports System.Drawing.Printing
 
 ' The rules, branches and error paths that the jobs rest on.
 Public Class RuleTests
-    Private Shared ReadOnly Readings() As String = {"20,30,,", "22,32,,", "24,34,,", "26,36,,"}
-
     Private Shared Sub LoadData(ByVal ParamArray units()() As Double)
         For i As Integer = 0 To 3
             gMeasUnitData(i).msetting.measflg = i < units.Length
