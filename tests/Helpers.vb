@@ -80,8 +80,9 @@ Module Helpers
         Return target.GetType().GetMethod(name, Hidden).Invoke(target, args)
     End Function
 
-    Public Function Field(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, Hidden).GetValue(target)
+    ' The readings a unit's buffer holds.
+    Public Function Values(ByVal id As Integer) As Double()
+        Return gMeasUnitData(id).vbuf.Cast(Of Double).ToArray()
     End Function
 
     ' A left-button press on the chart at the given pixel.

@@ -3,10 +3,6 @@ Imports System.Windows.Forms.DataVisualization.Charting
 ' One test a job of the main window (../shared/JOBS.md), each started from the window as a user
 ' starts it.
 Public Class JobTests
-    Private Shared Function Values(ByVal id As Integer) As Double()
-        Return gMeasUnitData(id).vbuf.Cast(Of Double).ToArray()
-    End Function
-
     <Fact>
     Public Sub Job01_StartShowsTheEmptyChartAndTheSavedConditions()
         SaveSetting("UinitTC", "MeasInfo", "MflagID2", "True")
