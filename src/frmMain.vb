@@ -1276,7 +1276,7 @@ Public Class frmMain
             If grSettingXMin <= 0 Then
                 grSettingXMin = 1
             End If
-            grSettingXMax = grSettingXMin + grSettingXNum
+            grSettingXMax = grSettingXMin + grSettingXNum - 1
             'グラフの横軸設定
             SetAxisXMaxmin(grSettingXMin, grSettingXMax)
             ChangeXDispmode()

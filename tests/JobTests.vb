@@ -223,7 +223,7 @@ Public Class JobTests
             Dim first As Integer = grSettingXMin
             Assert.Equal({first - 1.0, first + 9.0}, {ax.Minimum, ax.Maximum})
             frm.btnGrLeft.PerformClick()
-            Assert.Equal({first - 6.0, first + 5.0}, {ax.Minimum, ax.Maximum})
+            Assert.Equal({first - 6.0, first + 4.0}, {ax.Minimum, ax.Maximum})
             frm.btnGrRight.PerformClick()
             Assert.Equal({first - 1.0, first + 9.0}, {ax.Minimum, ax.Maximum})
             frm.optGMode1.PerformClick()
