@@ -139,8 +139,9 @@ Module mdlData
 
     ''' <summary>
     ''' Which units count is read from gMeasUnitData, not from data. Writes each selected unit's
-    ''' extremes back into data and returns the overall ones. Returns False, with maxV and minV
-    ''' untouched, when no unit is selected.
+    ''' extremes back into data and returns the overall ones; a unit with an empty buffer keeps
+    ''' its extremes and adds none. Returns False, with maxV and minV untouched, when no unit is
+    ''' selected, and True with them untouched when every selected unit's buffer is empty.
     ''' </summary>
     Public Function GetMeasMainDataMaxmin(ByRef maxV As Single, ByRef minV As Single, _
                                           ByRef data() As MeasUnitData) As Boolean
@@ -152,6 +153,8 @@ Module mdlData
         retset = False
         For i = 0 To UNITMAX - 1
             If mdlData.gMeasUnitData(i).msetting.measflg = True Then
+                retset = True
+                If data(i).vbuf.Count = 0 Then Continue For
                 Call GetIDDataMaxmin(data(i).vbuf, maxval, minval)
                 data(i).vmax = maxval
                 data(i).vmin = minval
