@@ -166,7 +166,6 @@ Module mdlData
             tmplist.Sort()
             minV = tmplist(0)
             maxV = tmplist(tmplist.Count - 1)
-            retset = True
         End If
         GetMeasMainDataMaxmin = retset
     End Function
