@@ -5,7 +5,7 @@ Public Class dlgDispData
     ''' unit headed as the chart's legend, and the row of the chart's cursor selected.
     ''' </summary>
     Public Sub SetInitDispData()
-        For i As Byte = 0 To 3
+        For i As Byte = 0 To UNITMAX - 1
             ListView1.Columns(i + 2).Text = MyChart.Series(i).LegendText
         Next
         ListView1.VirtualListSize = gMeasMainData.DataCounter
@@ -28,7 +28,7 @@ Public Class dlgDispData
         Dim dataNo As Integer = e.ItemIndex + 1
         e.Item = New ListViewItem(CStr(dataNo))
         e.Item.SubItems.Add(GetPastMeasTMStr(dataNo).Replace(vbCrLf, " "))
-        For i As Byte = 0 To 3
+        For i As Byte = 0 To UNITMAX - 1
             If gMeasUnitData(i).msetting.measflg = True And e.ItemIndex < gMeasUnitData(i).vbuf.Count Then
                 e.Item.SubItems.Add(Format(gMeasUnitData(i).vbuf.Item(e.ItemIndex), "###0.000"))
             Else

@@ -35,26 +35,26 @@ Public Class dlgSetting
 
 #Region "設定画面表示処理"
     Private Sub SetFrmCtrlArray()
-        ReDim mCombbox(3)
+        ReDim mCombbox(UNITMAX - 1)
         mCombbox(0) = ComboBox1
         mCombbox(1) = ComboBox2
         mCombbox(2) = ComboBox3
         mCombbox(3) = ComboBox4
-        ReDim mMeasChkbox(3)
+        ReDim mMeasChkbox(UNITMAX - 1)
         mMeasChkbox(0) = chkID0
         mMeasChkbox(1) = chkID1
         mMeasChkbox(2) = chkID2
         mMeasChkbox(3) = chkID3
     End Sub
     Private Sub SetUnitComboList()
-        For ch As Byte = 0 To 3
+        For ch As Byte = 0 To UNITMAX - 1
             For item As Byte = 0 To listSetStr.Length - 1
                 mCombbox(ch).Items.Add(listSetStr(item))
             Next
         Next
     End Sub
     Private Sub DispSetting()
-        For ch As Byte = 0 To 3
+        For ch As Byte = 0 To UNITMAX - 1
             mMeasChkbox(ch).Checked = mSetdata.unitset(ch).measflg
             mCombbox(ch).SelectedIndex = mSetdata.unitset(ch).TcTypeFlg
         Next
@@ -85,7 +85,7 @@ Public Class dlgSetting
         Dim tm As Integer
         Dim mode As Integer
         n = 0
-        For ch As Byte = 0 To 3
+        For ch As Byte = 0 To UNITMAX - 1
             If mMeasChkbox(ch).Checked Then n = n + 1
         Next
         If n = 0 Then
@@ -129,7 +129,7 @@ Public Class dlgSetting
     End Function
 
     Private Sub GetSetting()
-        For ch As Byte = 0 To 3
+        For ch As Byte = 0 To UNITMAX - 1
             mSetdata.unitset(ch).measflg = mMeasChkbox(ch).Checked
             mSetdata.unitset(ch).TcTypeFlg = mCombbox(ch).SelectedIndex
         Next

@@ -216,7 +216,7 @@ Public Class frmMain
         gTempFilename = ""
 
         '測定データ格納領域設定
-        For i = 0 To 3
+        For i = 0 To UNITMAX - 1
             gMeasUnitData(i).vbuf = New ArrayList
         Next
 
@@ -302,9 +302,9 @@ Public Class frmMain
     Public Sub SetXAxisTitle(ByVal flg As Byte)
 
         If flg = 0 Then
-            lblXTitle.Text = "測定時刻(年/月/日 hh:mm:ss)"
+            lblXTitle.Text = XTITLE1
         Else
-            lblXTitle.Text = "測定経過時間(D.hh:mm:ss)"
+            lblXTitle.Text = XTITLE2
         End If
     End Sub
     Private Sub ClearDispTimetext()
@@ -423,7 +423,7 @@ Public Class frmMain
 
     Private Sub SetMeasSetting()
         Dim i As Byte
-        For i = 0 To 3
+        For i = 0 To UNITMAX - 1
             gMeasUnitData(i).msetting.measflg = gSetData.unitset(i).measflg
             gMeasUnitData(i).msetting.TcTypeFlg = gSetData.unitset(i).TcTypeFlg
         Next
@@ -527,8 +527,8 @@ Public Class frmMain
                 ' draws and writes.
                 If renturnflg = True Then
                     TimerDevMeas.Enabled = True
-                    TimerDevMeas.Interval = 300
-                    TimerGraph.Interval = 500
+                    TimerDevMeas.Interval = TSUTIMER
+                    TimerGraph.Interval = GRTIMER
                     TimerGraph.Enabled = True
                     TimerTempFile.Interval = 1000
                     TimerTempFile.Enabled = True
@@ -547,7 +547,7 @@ Public Class frmMain
 
     Private Sub DispMeasData()
         Dim measStr As String
-        For i As Byte = 0 To 3
+        For i As Byte = 0 To UNITMAX - 1
             If gMeasUnitData(i).msetting.measflg = True Then
                 ' A channel whose buffer lags DataCounter shows blank rather than an older value.
                 If gMeasMainData.DataCounter = gMeasUnitData(i).vbuf.Count Then
@@ -585,7 +585,7 @@ Public Class frmMain
             mFstDrawflg = True
         End If
 
-        For i As Byte = 0 To 3
+        For i As Byte = 0 To UNITMAX - 1
             If gMeasUnitData(i).msetting.measflg = True Then
                 dreterPoint = MyChart.Series(i).Points.Count
                 readDataNum = gMeasUnitData(i).vbuf.Count
@@ -637,7 +637,7 @@ Public Class frmMain
                 gMeasMainData.DataCounter = datnum
                 DispMeadDataValue()
                 DrawChartMeasdata()
-                If gMeasMainData.DataCounter >= 1000000 Then
+                If gMeasMainData.DataCounter >= DATBUFMAX Then
                     returnflg = 1
                 End If
 
@@ -952,7 +952,7 @@ Public Class frmMain
             mFstDrawflg = True
         End If
         Dim tmpcnt As Integer = 0
-        For i As Byte = 0 To 3
+        For i As Byte = 0 To UNITMAX - 1
             If gMeasUnitData(i).msetting.measflg = True Then
                 dreterPoint = MyChart.Series(i).Points.Count
                 If dreterPoint < gMeasMainData.DataCounter Then
@@ -1013,8 +1013,8 @@ Public Class frmMain
                 instr = br.ReadString
                 ' A first string shorter than three characters throws here and is reported as 1,
                 ' not 2.
-                fileVstr = instr.Substring(0, 3)
-                If fileVstr <> "Ver" Then
+                fileVstr = instr.Substring(0, MYVERSTR.Length)
+                If fileVstr <> MYVERSTR Then
                     br.Close()
                     fs.Close()
                     returnflg = 2
@@ -1030,7 +1030,7 @@ Public Class frmMain
                 gMeasMainData.MeasStartDate = mydate
 
                 'メモを読込む
-                For i = 0 To 4
+                For i = 0 To FILEMEMOMAX - 1
                     instr = br.ReadString
                     gMeasMainData.FileMemo(i) = instr
                 Next
@@ -1045,11 +1045,11 @@ Public Class frmMain
                 gMeasMainData.measType = CBool(br.ReadBoolean)
 
                 '測定機器　熱電対タイプ
-                For n = 0 To 3
+                For n = 0 To UNITMAX - 1
                     gMeasUnitData(n).msetting.TcTypeFlg = br.ReadByte
                 Next
                 'データ本体の読み込み 測定データ数
-                For n = 0 To 3
+                For n = 0 To UNITMAX - 1
                     gMeasUnitData(n).msetting.measflg = False
                     gMeasUnitData(n).vbuf.Clear()
                     xnum = br.ReadInt32
@@ -1511,7 +1511,7 @@ Public Class frmMain
     Private Sub DispCursorDataValue()
         Dim measStr As String
 
-        For i As Byte = 0 To 3
+        For i As Byte = 0 To UNITMAX - 1
             ' The cursor is zero-based, and a position past a channel's buffer shows blank.
             If gMeasUnitData(i).msetting.measflg = True And grXCurPos >= 0 Then
                 If gMeasUnitData(i).vbuf.Count > 0 And grXCurPos < gMeasUnitData(i).vbuf.Count Then

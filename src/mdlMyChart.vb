@@ -145,7 +145,7 @@ Module mdlMyChart
         With MyChart
             For i = 0 To mdlData.UNITMAX - 1
                 .Series(i).Points.Clear()                            'System. NotSupportedException
-                If i < 4 Then
+                If i < mdlData.UNITMAX Then
                     If mdlData.gMeasUnitData(i).msetting.measflg = True Then
                         .Series(i).LegendText = "ID" & i.ToString & " " & _
                            GetConnectTypeString(mdlData.gMeasUnitData(i).msetting.TcTypeFlg)
@@ -193,8 +193,8 @@ Module mdlMyChart
         Dim ymx, ymn As Integer
         Dim yinterval As Integer
         If flg = 0 Then                                                 '縦軸の設定が自動の場合
-            ymx = ((maxV \ 100) + 1) * 100                              '上限値は現在値の上限値(100間隔）
-            ymn = ((minV \ 100) - 1) * 100                              '上限値は現在値の下限値(100間隔）
+            ymx = ((maxV \ AXISPITCH_Y) + 1) * AXISPITCH_Y                              '上限値は現在値の上限値(100間隔）
+            ymn = ((minV \ AXISPITCH_Y) - 1) * AXISPITCH_Y                              '上限値は現在値の下限値(100間隔）
         Else
             '最大値・最小値の間隔が1なので目盛の少数表示になるため，最大値と最小値が小数の場合のみ
             '小数点以下表示をしないために，最大値は小数点以下切り上げ，最小値は小数点以下切り捨てをして整数表示をする

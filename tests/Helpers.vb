@@ -12,7 +12,7 @@ Module Helpers
         Dim path As String = IO.Path.GetTempFileName()
         IO.File.WriteAllLines(path, readings)
         Environment.SetEnvironmentVariable("TUSBS01TC_DATA", path)
-        For id As Short = 0 To 3
+        For id As Short = 0 To UNITMAX - 1
             Tusbs01tc_Device_Close(id)
         Next
         Dim frm As New frmMain
@@ -96,7 +96,7 @@ Module Steps
     ' The conditions a user sets in 測定条件設定: the units, the PC's timer or the device's, the
     ' interval in ms, and the averaging count (1: none).
     Public Sub SetConditions(ByVal units() As Integer, ByVal pcTimer As Boolean, ByVal interval As Integer, Optional ByVal averNum As Integer = 1)
-        For i As Integer = 0 To 3
+        For i As Integer = 0 To UNITMAX - 1
             gSetData.unitset(i).measflg = units.Contains(i)
         Next
         gSetData.tmflg = pcTimer

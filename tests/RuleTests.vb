@@ -3,7 +3,7 @@ Imports System.Drawing.Printing
 ' The rules, branches and error paths that the jobs rest on.
 Public Class RuleTests
     Private Shared Sub LoadData(ByVal ParamArray units()() As Double)
-        For i As Integer = 0 To 3
+        For i As Integer = 0 To UNITMAX - 1
             gMeasUnitData(i).msetting.measflg = i < units.Length
             gMeasUnitData(i).msetting.TcTypeFlg = 4
             gMeasUnitData(i).vbuf.Clear()
