@@ -83,7 +83,7 @@ Public Class dlgSetting
         Dim rslt As Boolean = False
         Dim ret As Boolean = True
         Dim tm As Integer
-        Dim mode As Integer
+        Dim tmMin As Integer
         n = 0
         For ch As Byte = 0 To UNITMAX - 1
             If mMeasChkbox(ch).Checked Then n = n + 1
@@ -107,12 +107,12 @@ Public Class dlgSetting
                 ' With averaging, seconds mode needs at least 10 s (10000 ms); without it, 1 s.
                 ' The upper limit is 65535 s either way.
                 If chkAverage.Checked Then
-                    mode = 10000
+                    tmMin = 10000
                 Else
-                    mode = 1000
+                    tmMin = 1000
                 End If
                 tm = CInt(txtTimer2.Text) * 1000
-                If tm >= mode And tm <= 65535000 Then
+                If tm >= tmMin And tm <= 65535000 Then
                     rslt = True
                 End If
             End If

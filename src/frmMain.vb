@@ -174,7 +174,7 @@ Public Class frmMain
     Private Function GetSetXDatnumIndex(ByVal dnum As Integer) As Integer
         'データ数より表示数リストの選択インデックスを選択する
 
-        Dim chkdnym As Integer
+        Dim prevdnum As Integer
         Dim nowdnum As Integer
         Dim itemcnt As Integer
 
@@ -183,12 +183,12 @@ Public Class frmMain
         returnindex = itemcnt - 1
         For i As Integer = 0 To itemcnt - 1
             If i = 0 Then
-                chkdnym = 0
+                prevdnum = 0
             Else
-                chkdnym = CInt(cmbDispDatnum.Items(i - 1).ToString)
+                prevdnum = CInt(cmbDispDatnum.Items(i - 1).ToString)
             End If
             nowdnum = CInt(cmbDispDatnum.Items(i).ToString)
-            If chkdnym < dnum And dnum <= nowdnum Then
+            If prevdnum < dnum And dnum <= nowdnum Then
                 returnindex = i
                 Exit For
             End If
@@ -395,7 +395,7 @@ Public Class frmMain
             If gMeasMainData.DataCounter < grXCurPos + 1 Then
                 grXCurPos = gMeasMainData.DataCounter - 1
                 SetXCursorPosition(grXCurPos + 1)
-                DispMeadDataValue()
+                DispMeasDataValue()
                 lblDataCursor.Text = GetPastMeasTMStr(grXCurPos + 1)
             End If
         ElseIf grXCurPos < 1 Then
@@ -511,21 +511,21 @@ Public Class frmMain
             Else
                 'デバイスタイマーを使用　　測定のインターバル以外を調整する
 
-                Dim renturnflg As Boolean = False
+                Dim returnflg As Boolean = False
                 Dim samplingTime As Short
                 If gMeasMainData.averflg = False Then
                     ' The step is the interval divided by 10, so 1000 gives 100. The Double
                     ' quotient is rounded into the Short, so 25 gives 2.5, which is stored as 2.
                     samplingTime = gMeasMainData.tmInterval / 10
-                    renturnflg = StartSampling(samplingTime)
+                    returnflg = StartSampling(samplingTime)
                 Else
                     samplingTime = 1
-                    renturnflg = StartSampling(samplingTime)
+                    returnflg = StartSampling(samplingTime)
                 End If
                 ' TimerDevMeas polls every 300 ms, TimerGraph redraws every 500 ms and
                 ' TimerTempFile writes every second. In PC-timer mode TimerGraph alone measures,
                 ' draws and writes.
-                If renturnflg = True Then
+                If returnflg = True Then
                     TimerDevMeas.Enabled = True
                     TimerDevMeas.Interval = TSUTIMER
                     TimerGraph.Interval = GRTIMER
@@ -574,8 +574,8 @@ Public Class frmMain
     ''' </summary>
     Private Sub DrawChartMeasdata()
         '測定データ部分のグラフを書く
-        Dim MinAdd As Integer
-        Dim dreterPoint As Integer
+        Dim addNum As Integer
+        Dim drawnNum As Integer
         Dim readDataNum As Integer
         Dim addData As Single
 
@@ -587,17 +587,17 @@ Public Class frmMain
 
         For i As Byte = 0 To UNITMAX - 1
             If gMeasUnitData(i).msetting.measflg = True Then
-                dreterPoint = MyChart.Series(i).Points.Count
+                drawnNum = MyChart.Series(i).Points.Count
                 readDataNum = gMeasUnitData(i).vbuf.Count
-                If readDataNum > dreterPoint Then
-                    MinAdd = readDataNum - dreterPoint
+                If readDataNum > drawnNum Then
+                    addNum = readDataNum - drawnNum
                 Else
-                    MinAdd = 0
+                    addNum = 0
                 End If
-                If MinAdd > 0 Then
-                    For n As Integer = 0 To MinAdd - 1
-                        addData = CSng(gMeasUnitData(i).vbuf.Item(dreterPoint + n))
-                        MyChart.Series(i).Points.AddXY(dreterPoint + n, addData)
+                If addNum > 0 Then
+                    For n As Integer = 0 To addNum - 1
+                        addData = CSng(gMeasUnitData(i).vbuf.Item(drawnNum + n))
+                        MyChart.Series(i).Points.AddXY(drawnNum + n, addData)
                     Next
                 End If
             End If
@@ -635,7 +635,7 @@ Public Class frmMain
             Dim datnum As Integer = GetMeasDatnumMax()
             If datnum > gMeasMainData.DataCounter Then
                 gMeasMainData.DataCounter = datnum
-                DispMeadDataValue()
+                DispMeasDataValue()
                 DrawChartMeasdata()
                 If gMeasMainData.DataCounter >= DATBUFMAX Then
                     returnflg = 1
@@ -940,8 +940,8 @@ Public Class frmMain
     ''' </summary>
     Private Function DrawFileData(ByVal maxcnt As Integer) As Boolean
         'ファイルデータ部分のグラフを書く
-        Dim MinAdd As Integer
-        Dim dreterPoint As Integer
+        Dim addNum As Integer
+        Dim drawnNum As Integer
         Dim readDataNum As Integer
         Dim addData As Single
         Dim returnflg As Boolean = False
@@ -954,14 +954,14 @@ Public Class frmMain
         Dim tmpcnt As Integer = 0
         For i As Byte = 0 To UNITMAX - 1
             If gMeasUnitData(i).msetting.measflg = True Then
-                dreterPoint = MyChart.Series(i).Points.Count
-                If dreterPoint < gMeasMainData.DataCounter Then
+                drawnNum = MyChart.Series(i).Points.Count
+                If drawnNum < gMeasMainData.DataCounter Then
                     readDataNum = maxcnt
-                    MinAdd = readDataNum - dreterPoint
-                    For n As Integer = 0 To MinAdd - 1
-                        If dreterPoint + n < gMeasUnitData(i).vbuf.Count Then
-                            addData = CSng(gMeasUnitData(i).vbuf.Item(dreterPoint + n))
-                            MyChart.Series(i).Points.AddXY(dreterPoint + n, addData)
+                    addNum = readDataNum - drawnNum
+                    For n As Integer = 0 To addNum - 1
+                        If drawnNum + n < gMeasUnitData(i).vbuf.Count Then
+                            addData = CSng(gMeasUnitData(i).vbuf.Item(drawnNum + n))
+                            MyChart.Series(i).Points.AddXY(drawnNum + n, addData)
                         End If
                     Next
                 End If
@@ -1466,23 +1466,23 @@ Public Class frmMain
                     'データ表示中（サブウインドゥのカーソルを同期）
                     Try
                         If gDlgDispDataflg = 2 Then
-                            Dim temp As Integer
+                            Dim dataIndex As Integer
 
                             ' Passes -1 when the cursor is beyond the data.
                             If grXCurPos < gMeasMainData.DataCounter Then
-                                temp = CInt(grXCurPos)
+                                dataIndex = CInt(grXCurPos)
                             Else
-                                temp = -1
+                                dataIndex = -1
                             End If
 
-                            mDispDataDlg.DispCursorData(temp)
+                            mDispDataDlg.DispCursorData(dataIndex)
                         End If
                     Catch ex As Exception
                     End Try
                 End If
 
                 '測定値の表示
-                DispMeadDataValue()
+                DispMeasDataValue()
             Else
                 ClearDispTimetext()
             End If
@@ -1534,7 +1534,7 @@ Public Class frmMain
 
     End Sub
 
-    Public Sub DispMeadDataValue()
+    Public Sub DispMeasDataValue()
         '測定値表示
         '現在測定表示の場合は最新の測定値、カーソル表示の場合はカーソル位置の値を表示する
         If gDispDataValueflg = 0 Then
@@ -1555,7 +1555,7 @@ Public Class frmMain
         Else
             gDispDataValueflg = 1
         End If
-        DispMeadDataValue()
+        DispMeasDataValue()
     End Sub
 
     ''' <summary>
@@ -1590,7 +1590,7 @@ Public Class frmMain
                 ' the cursor at 5000.
                 tmppos = grSettingXMin + (grSettingXMax - grSettingXMin) \ 2
                 SetXCursorPosition(tmppos)
-                DispMeadDataValue()
+                DispMeasDataValue()
                 dlgMessage.Close()
             Else
 
