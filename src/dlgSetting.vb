@@ -10,7 +10,6 @@ Public Class dlgSetting
     Private listSetStr As String() = {"B熱電対", "R熱電対", "S熱電対", "N熱電対", "K熱電対", "E熱電対", "J熱電対", "T熱電対"}
 
     Public Sub SetData(ByVal data As MeasSetting)
-        ReDim mSetdata.unitset(3)
         mSetdata = data
     End Sub
     Public Sub GetData(ByRef data As MeasSetting)
@@ -81,7 +80,6 @@ Public Class dlgSetting
     Private Function CheckSettingData() As Boolean
         Dim n As Byte
         Dim rslt As Boolean = False
-        Dim ret As Boolean = True
         Dim tm As Integer
         Dim tmMin As Integer
         n = 0
@@ -90,8 +88,7 @@ Public Class dlgSetting
         Next
         If n = 0 Then
             MessageBox.Show("使用するユニットを選択して下さい", "Error")
-            ret = False
-            Return ret
+            Return False
         End If
 
         Try
@@ -121,11 +118,10 @@ Public Class dlgSetting
 
         If rslt = False Then
             MessageBox.Show("時間の入力に誤りがあります", "Error")
-            ret = False
-            Return ret
+            Return False
         End If
 
-        Return ret
+        Return True
     End Function
 
     Private Sub GetSetting()

@@ -437,9 +437,7 @@ Public Class frmMain
 
     Private Sub btnMeasure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMeasure.Click
         '測定ボタン
-        Dim genzaistep As Boolean = False
         If gMeasMainData.Measflg = False Then
-            genzaistep = True
             ' Confirmation is asked only when data exists and its temp file is still on disk.
             If gMeasMainData.DataCounter > 0 And System.IO.File.Exists(gTempFilename) = True Then
                 'データ消去してもよいか確認
@@ -849,14 +847,11 @@ Public Class frmMain
         DispXAxisScroll()
         'X軸測定時刻　経過時間軸
         DispXAxisTMtype()
-        'X軸の軸タイトル
-        DispXAxisTMtype()
 
     End Sub
 
     Private Sub cmbDispDatnum_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbDispDatnum.SelectedIndexChanged
         '表示データ数コンボボックスの設定
-        Dim temp As Integer = gMeasMainData.DataCounter
         ' Full view is not recalculated here, and auto-scroll recomputes only while measuring.
         If grSettingXType = 1 Then
             SetScrollAxisX()
@@ -1035,14 +1030,14 @@ Public Class frmMain
                     gMeasMainData.FileMemo(i) = instr
                 Next
                 '測定時刻間隔
-                gMeasMainData.tmflg = CBool(br.ReadBoolean)
+                gMeasMainData.tmflg = br.ReadBoolean
                 '測定時刻間隔
                 gMeasMainData.tmInterval = br.ReadInt32
                 'データの抽出平均区間数
-                gMeasMainData.averflg = CBool(br.ReadBoolean)
+                gMeasMainData.averflg = br.ReadBoolean
 
                 'データ表示タイプ
-                gMeasMainData.measType = CBool(br.ReadBoolean)
+                gMeasMainData.measType = br.ReadBoolean
 
                 '測定機器　熱電対タイプ
                 For n = 0 To UNITMAX - 1
@@ -1387,13 +1382,7 @@ Public Class frmMain
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim ReturnImage As Image
-        Dim xPmultifp As Single
-
-        ReturnImage = GetMeasGraphImage()
-        xPmultifp = GetMultGrsize()
-
-        PrintSetGraphImage(ReturnImage, xPmultifp)
+        PrintSetGraphImage(GetMeasGraphImage(), GetMultGrsize())
         PrintMeasGraph(e)
 
     End Sub

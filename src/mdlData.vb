@@ -128,8 +128,7 @@ Module mdlData
     ''' unchanged.
     ''' </summary>
     Private Sub GetIDDataMaxmin(ByRef datV As ArrayList, ByRef maxV As Single, ByRef minV As Single)
-        Dim data As New ArrayList
-        data = datV.Clone()
+        Dim data As ArrayList = datV.Clone()
         If data.Count > 0 Then
             data.Sort()
             minV = data(0)

@@ -249,12 +249,6 @@ Module mdlMyChart
     ''' rather than an error.
     ''' </summary>
     Public Function GetMultGrsize() As Single
-        Dim height, width As Integer
-        Dim ratio As Single
-        ratio = 1.0
-        height = MyChart.Height
-        width = MyChart.Width
-        ratio = CSng(width / height)
-        GetMultGrsize = ratio
+        GetMultGrsize = CSng(MyChart.Width / MyChart.Height)
     End Function
 End Module
