@@ -1,10 +1,9 @@
 Imports System.Windows.Forms.DataVisualization.Charting
 
-' One test a job of the main window (../shared/JOBS.md), each started from the window as a user
-' starts it.
+' One test a job of the main window, each started from the window as a user starts it.
 Public Class JobTests
     <Fact>
-    Public Sub Job01_StartShowsTheEmptyChartAndTheSavedConditions()
+    Public Sub StartShowsTheEmptyChartAndTheSavedConditions()
         SaveSetting("UinitTC", "MeasInfo", "MflagID2", "True")
         SaveSetting("UinitTC", "MeasInfo", "IntervalTM", "5000")
         Using frm As frmMain = OpenMain(Readings)
@@ -20,7 +19,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job02_MeasuringConditionsAreTakenFromTheDialog()
+    Public Sub MeasuringConditionsAreTakenFromTheDialog()
         Using frm As frmMain = OpenMain(Readings)
             OnDialog(Of dlgSetting)(Sub(d)
                                         d.chkID0.Checked = False
@@ -44,7 +43,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job03_SavedConditionsComeBackAtTheNextStart()
+    Public Sub SavedConditionsComeBackAtTheNextStart()
         Using frm As frmMain = OpenMain(Readings)
             SetConditions({3}, False, 250, 25)
             gSetData.unitset(3).TcTypeFlg = 7
@@ -64,7 +63,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job04_MeasuringByThePCTimerTakesAReadingATick()
+    Public Sub MeasuringByThePCTimerTakesAReadingATick()
         Using frm As frmMain = OpenMain(Readings)
             SetConditions({0, 1}, True, 1000)
             frm.btnMeasure.PerformClick()
@@ -82,7 +81,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job05_MeasuringByTheDeviceTimerWithAndWithoutAveraging()
+    Public Sub MeasuringByTheDeviceTimerWithAndWithoutAveraging()
         Using frm As frmMain = OpenMain(Readings)
             Measure(frm)
             Assert.Equal({20.0, 22.0, 24.0, 26.0, 20.0}, Values(0).Take(5))
@@ -98,7 +97,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job06_AUnitNotFoundShowsItsCodeAndDoesNotMeasure()
+    Public Sub AUnitNotFoundShowsItsCodeAndDoesNotMeasure()
         Using frm As frmMain = OpenMain(Readings)
             SetConditions({0, 2}, True, 1000)
             Dim texts As List(Of String) = Answering(DialogResult.OK, Sub() frm.btnMeasure.PerformClick())
@@ -114,7 +113,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job07_DataDisplayListsTheReadingsAndFollowsTheCursor()
+    Public Sub DataDisplayListsTheReadingsAndFollowsTheCursor()
         Using frm As frmMain = OpenMain(Readings)
             Measure(frm)
             frm.btnDisp.PerformClick()
@@ -134,7 +133,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job08_SaveWritesTheMemosAndTheData()
+    Public Sub SaveWritesTheMemosAndTheData()
         Dim path As String = NewFileName()
         Using frm As frmMain = OpenMain(Readings)
             Measure(frm)
@@ -157,7 +156,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job09_ReadingAFileDrawsItsReadings()
+    Public Sub ReadingAFileDrawsItsReadings()
         Dim path As String = NewFileName()
         Using frm As frmMain = OpenMain(Readings)
             Measure(frm)
@@ -174,7 +173,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job10_PrintPreviewsTheGraphPage()
+    Public Sub PrintPreviewsTheGraphPage()
         Using frm As frmMain = OpenMain(Readings)
             Assert.Equal({"データがありません"}, Answering(DialogResult.OK, Sub() frm.btnPrint.PerformClick()))
             Measure(frm)
@@ -194,7 +193,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job11_YAxisAutomaticOrFixedByTheBoxes()
+    Public Sub YAxisAutomaticOrFixedByTheBoxes()
         Using frm As frmMain = OpenMain(Readings)
             Measure(frm)
             Dim ax As Axis = frm.Chart1.ChartAreas(0).AxisY
@@ -214,7 +213,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job12_XAxisWholeDataOrScrolledByHand()
+    Public Sub XAxisWholeDataOrScrolledByHand()
         Using frm As frmMain = OpenMain(Readings)
             Measure(frm)
             Dim ax As Axis = frm.Chart1.ChartAreas(0).AxisX
@@ -232,7 +231,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job13_XLabelsTimeOfDayOrElapsed()
+    Public Sub XLabelsTimeOfDayOrElapsed()
         Using frm As frmMain = OpenMain(Readings)
             Measure(frm)
             frm.optDispmode1.Checked = True
@@ -248,7 +247,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job14_ValuesAtTheChartCursor()
+    Public Sub ValuesAtTheChartCursor()
         Using frm As frmMain = OpenMain(Readings)
             Measure(frm)
             frm.optDV2.PerformClick()
@@ -263,7 +262,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job15_CloseIsRefusedWhileMeasuringAndAsksFirst()
+    Public Sub CloseIsRefusedWhileMeasuringAndAsksFirst()
         Dim frm As frmMain = OpenMain(Readings)
         Assert.Equal({"終了しますか"}, Answering(DialogResult.No, Sub() frm.btnClose.PerformClick()))
         SetConditions({0}, True, 1000)
