@@ -186,7 +186,7 @@ Module mdlMyChart
         If dValue - Math.Floor(dValue) <> 0 Then
             Return True
         End If
-        Exit Function
+        Return False
     End Function
     'チャートの縦軸レンジの設定
     Public Sub SetAxisYMaxmin(ByRef maxV As Single, ByRef minV As Single, ByVal flg As Byte)
