@@ -1579,6 +1579,7 @@ Public Class frmMain
                 ' the cursor at 5000.
                 tmppos = grSettingXMin + (grSettingXMax - grSettingXMin) \ 2
                 SetXCursorPosition(tmppos)
+                DispCursorTM(grXCurPos)
                 DispMeasDataValue()
                 dlgMessage.Close()
             Else

@@ -169,6 +169,7 @@ Public Class JobTests
             Assert.Equal(saved.Length, frm.Chart1.Series(1).Points.Count)
             Assert.Equal("memo", gMeasMainData.FileMemo(0))
             Assert.Equal("開始時刻： " & gMeasMainData.MeasStartDate.ToString("yyyy/M/d H:m:s"), frm.lblStartDateTime.Text)
+            Assert.Equal(GetPastMeasTMStr(grXCurPos + 1), frm.lblDataCursor.Text)
         End Using
     End Sub
 
